@@ -38,11 +38,10 @@ Public Class frmMain
             Dim SaveFileDialog As New SaveFileDialog
             SaveFileDialog.Filter = "Image Files (*.bmp, *.gif, *.jpg)|*.bmp;*.gif;*.jpg"
             If SaveFileDialog.ShowDialog() = DialogResult.OK Then
-                ' EndsWith is case-sensitive here, so any name not ending in lowercase bmp or gif,
-                ' such as ".BMP", is saved as JPEG.
-                If SaveFileDialog.FileName.EndsWith("bmp") Then
+                ' The ending picks the format whatever its case; any other ending is saved as JPEG.
+                If SaveFileDialog.FileName.EndsWith("bmp", StringComparison.OrdinalIgnoreCase) Then
                     pbCrop.Image.Save(SaveFileDialog.FileName, Imaging.ImageFormat.Bmp)
-                ElseIf SaveFileDialog.FileName.EndsWith("gif") Then
+                ElseIf SaveFileDialog.FileName.EndsWith("gif", StringComparison.OrdinalIgnoreCase) Then
                     pbCrop.Image.Save(SaveFileDialog.FileName, Imaging.ImageFormat.Gif)
                 Else
                     pbCrop.Image.Save(SaveFileDialog.FileName, Imaging.ImageFormat.Jpeg)

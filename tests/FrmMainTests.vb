@@ -137,7 +137,7 @@ Public Class FrmMainTests
 
         SelectAcrossTheMiddle()
         Answer(form.btnCrop)
-        For Each saved In {("crop.bmp", ImageFormat.Bmp), ("crop.gif", ImageFormat.Gif), ("crop.jpg", ImageFormat.Jpeg)}
+        For Each saved In {("crop.bmp", ImageFormat.Bmp), ("crop.gif", ImageFormat.Gif), ("crop.jpg", ImageFormat.Jpeg), ("crop.BMP", ImageFormat.Bmp)}
             Dim file = Path.Combine(folder, saved.Item1)
             Assert.Equal({"Save As"}, Answer(form.btnSave, Typing(file)))
             Using written = Image.FromFile(file)
