@@ -22,7 +22,9 @@ Public Class frmMain
             Dim OpenFileDialog As New OpenFileDialog
             OpenFileDialog.Filter = "Image Files (*.bmp, *.gif, *.jpg)|*.bmp;*.gif;*.jpg"
             If OpenFileDialog.ShowDialog() = DialogResult.OK Then
+                Dim oldImage As Image = p.Image
                 p.Image = Image.FromFile(OpenFileDialog.FileName, True)
+                If Not oldImage Is Nothing Then oldImage.Dispose()
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message, " Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -84,7 +86,11 @@ Public Class frmMain
             ' This overload draws only the destRect part of the source, placed at 0,0 of the new
             ' bitmap.
             grap.DrawImage(sourceBitmap, 0, 0, destRect, GraphicsUnit.Pixel)
+            grap.Dispose()
+            sourceBitmap.Dispose()
+            Dim oldCrop As Image = pbCrop.Image
             pbCrop.Image = cropBitmap
+            If Not oldCrop Is Nothing Then oldCrop.Dispose()
         Catch ex As Exception
             MessageBox.Show(ex.Message, " Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -99,6 +105,7 @@ Public Class frmMain
                 cropY = e.Y
                 ' The pen takes the current colour, size and dash style at each press. A size of 0
                 ' draws a one-pixel line.
+                If Not cropPen Is Nothing Then cropPen.Dispose()
                 cropPen = New Pen(cropPenColor, cropPenSize)
                 cropPen.DashStyle = cropDashStyle
                 Me.Cursor = Cursors.Cross
@@ -121,7 +128,9 @@ Public Class frmMain
                 ' A press at X=50 and a move to X=150 gives a width of 100.
                 cropWidth = e.X - cropX
                 cropHeight = e.Y - cropY
-                p.CreateGraphics.DrawRectangle(cropPen, cropX, cropY, cropWidth, cropHeight)
+                Using cropGraphics As Graphics = p.CreateGraphics
+                    cropGraphics.DrawRectangle(cropPen, cropX, cropY, cropWidth, cropHeight)
+                End Using
                 txtX.Text = cropX
                 txtY.Text = cropY
                 txtWidth.Text = cropWidth
