@@ -73,8 +73,7 @@ Public Class frmMain
                 MessageBox.Show("You need to first select what portion of the image to crop.", " No cropping Cordinates!", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
             End If
-            Dim rectMakeRectangle As New Rectangle(cropX, cropY, cropWidth, cropHeight)
-            Dim destRect = rectMakeRectangle
+            Dim destRect As New Rectangle(cropX, cropY, cropWidth, cropHeight)
 
             ' p stretches its image to fit (StretchImage), so mouse coordinates are in control
             ' pixels. Copying the image at the control's size lets the selection be used unscaled.
